@@ -2,7 +2,7 @@ Public Class MainWindow
     Dim termos As New List(Of String)
     Dim Workers As New List(Of WorkerUI)
 
-    Private Sub main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Configuração da InterFace
         With ListView1
             .View = View.Details
