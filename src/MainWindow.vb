@@ -40,7 +40,7 @@ Public Class MainWindow
             ListView1.Items.Clear()
             ' The bound is inclusive, so a value of 2 starts three workers with ids 1 to 3.
             For index As Integer = 0 To CInt(NumericUpDown1.Value)
-                SpawWorkers(index + 1)
+                SpawnWorker(index + 1)
             Next
             Me.BringToFront()
             Me.Show()
@@ -55,7 +55,7 @@ Public Class MainWindow
     End Sub
 
 #Region "Functions"
-    Sub SpawWorkers(ByVal id As Integer)
+    Sub SpawnWorker(ByVal id As Integer)
         Dim w As New WorkerUI
         ' Every worker gets the same termos list instance, not its own copy.
         w.MyData = New TaskList(termos, id)
