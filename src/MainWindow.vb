@@ -63,8 +63,8 @@ Public Class MainWindow
         w.Show()
     End Sub
     Friend Sub Callback(ByVal data As infoBase)
-        ListView1.Items.Add(New ListViewItem(New String() {"Worker" & data.wId.ToString, data.Result, data.Tempo, data.Termo, data.Sucess.ToString, FormatDateTime(Date.Now, DateFormat.LongTime)}))
-        If data.Sucess = False Then
+        ListView1.Items.Add(New ListViewItem(New String() {"Worker" & data.wId.ToString, data.Result, data.Tempo, data.Termo, data.Success.ToString, FormatDateTime(Date.Now, DateFormat.LongTime)}))
+        If data.Success = False Then
             ListView1.Items(ListView1.Items.Count - 1).ForeColor = Color.Red
         End If
         ListView1.Items(ListView1.Items.Count - 1).EnsureVisible()

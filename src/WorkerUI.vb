@@ -12,7 +12,7 @@ Public Class WorkerUI
                     Dim pagina = Await wc.DownloadStringTaskAsync(ConfigurationManager.AppSettings("Portal") & Uri.EscapeDataString(termo))
                     ' One <li> per result.
                     data.Result = (Split(pagina, "<li>").Length - 1).ToString
-                    data.Sucess = True
+                    data.Success = True
                 End Using
             Catch ex As Exception
                 data.Result = ex.Message

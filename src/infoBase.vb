@@ -1,5 +1,5 @@
 Public Class infoBase
     Public wId As Integer
     Public Result, Tempo, Termo As String
-    Public Sucess As Boolean
+    Public Success As Boolean
 End Class
